@@ -134,10 +134,10 @@ Module Module1
     '*****************************************************************************************************************
     Sub main()
 
-        ' Runs before the dialog so that every request uses the configured port and transport.
+        ' Runs before the main window so that every request uses the configured port and transport.
         ReadConfigIni()
 
-        AnalyseTool.ShowDialog()
+        Application.Run(MainForm)
 
     End Sub
 

@@ -83,7 +83,7 @@ Partial Class _Main
         'MenuItem11
         '
         Me.MenuItem11.Index = 4
-        Me.MenuItem11.Text = "-"
+        Me.MenuItem11.Text = "&Validation Tool"
         '
         'MenuItem6
         '

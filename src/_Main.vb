@@ -55,11 +55,13 @@ Errdesc:
 
     End Sub
 
-    Private Sub MenuItem11_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem11_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         ValTool.ShowDialog()
     End Sub
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
+        AnalyseTool.TCtrl.SelectedTab = AnalyseTool.AbtPage
+        AnalyseTool.ShowDialog()
 
     End Sub
 End Class
