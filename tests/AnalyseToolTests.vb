@@ -54,9 +54,9 @@ Public Class AnalyseToolTests
     <Fact>
     Sub InstallKeyNeedsAKeyThenShowsTheServerRefusal()
         Dim t = Tool(1)
+        t.akey.Text = "KEY-1"
         Assert.Equal({"Product not selected or Activation Key not entered"}, Answer(Sub() t.InstallKey.PerformClick()))
         t.CheckBox1.Checked = True
-        t.akey.Text = "KEY-1"
         Assert.Equal({"The SSTLM stand-in holds no license: command 40 refused for SOFTWARE\PLANNER"}, Answer(Sub() t.InstallKey.PerformClick()))
     End Sub
 

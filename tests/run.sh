@@ -9,4 +9,4 @@ export MONO_IOMAP=all
 (cd $bin && PORT_TYPE=udp exec mono SSTLM.exe >/dev/null) &
 trap "kill $!" EXIT
 runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
-xvfb-run -a mono "$runner" $bin/Install.Tests.dll -parallel none ${VERBOSE:-}
+xvfb-run -a mono "$runner" $bin/Install.Tests.dll -parallel none
