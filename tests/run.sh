@@ -8,5 +8,6 @@ bin=tests/bin/Debug/net48
 export MONO_IOMAP=all
 (cd $bin && PORT_TYPE=udp exec mono SSTLM.exe >/dev/null) &
 trap "kill $!" EXIT
+sleep 1
 runner=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
 xvfb-run -a mono "$runner" $bin/Install.Tests.dll -parallel none

@@ -23,15 +23,20 @@ Module Server
         Console.WriteLine("SSTLM stand-in listening on port " & Port & If(UDP, " (TCP and UDP)", " (TCP)"))
         Do
             Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient()
-                Dim stream As Net.Sockets.NetworkStream = client.GetStream()
-                Dim buffer(1023) As Byte, request As String = ""
-                Do
-                    Dim n As Integer = stream.Read(buffer, 0, buffer.Length)
-                    If n = 0 Then Exit Do
-                    request &= Text.Encoding.ASCII.GetString(buffer, 0, n)
-                Loop Until request.Contains("<EOF>")
-                Dim reply() As Byte = Text.Encoding.ASCII.GetBytes(Answer(request, client.Client.RemoteEndPoint.ToString()))
-                stream.Write(reply, 0, reply.Length)
+                Try
+                    Dim stream As Net.Sockets.NetworkStream = client.GetStream()
+                    Dim buffer(1023) As Byte, request As String = ""
+                    Do
+                        Dim n As Integer = stream.Read(buffer, 0, buffer.Length)
+                        If n = 0 Then Exit Do
+                        request &= Text.Encoding.ASCII.GetString(buffer, 0, n)
+                    Loop Until request.Contains("<EOF>")
+                    Dim reply() As Byte = Text.Encoding.ASCII.GetBytes(Answer(request, client.Client.RemoteEndPoint.ToString()))
+                    stream.Write(reply, 0, reply.Length)
+                Catch ex As Exception
+                    ' One failed request (a peer gone, a busy log file) must not stop the server.
+                    Console.WriteLine(ex.Message)
+                End Try
             End Using
         Loop
     End Sub
@@ -39,10 +44,14 @@ Module Server
     Sub ServeUdp()
         Dim socket As New Net.Sockets.UdpClient(Port)
         Do
-            Dim peer As New Net.IPEndPoint(Net.IPAddress.Any, 0)
-            Dim request As String = Text.Encoding.ASCII.GetString(socket.Receive(peer))
-            Dim reply() As Byte = Text.Encoding.ASCII.GetBytes(Answer(request, peer.ToString()))
-            socket.Send(reply, reply.Length, peer)
+            Try
+                Dim peer As New Net.IPEndPoint(Net.IPAddress.Any, 0)
+                Dim request As String = Text.Encoding.ASCII.GetString(socket.Receive(peer))
+                Dim reply() As Byte = Text.Encoding.ASCII.GetBytes(Answer(request, peer.ToString()))
+                socket.Send(reply, reply.Length, peer)
+            Catch ex As Exception
+                Console.WriteLine(ex.Message)
+            End Try
         Loop
     End Sub
 
