@@ -9,6 +9,7 @@ Module Server
     Dim UDP As Boolean = False
     Dim HostName As String = Net.Dns.GetHostName()
     Dim MAC As String = New Manager.LicenseManagerClass().MACAdd(0)
+    Dim IP As String = Array.Find(Net.Dns.GetHostEntry(HostName).AddressList, Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork).ToString()
     Dim Stopper As Threading.Timer
 
     Sub Main()
@@ -79,13 +80,12 @@ Module Server
         IO.File.AppendAllText(LogFile, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & peer & " " & request & Environment.NewLine)
         Dim f() As String = request.Replace(",<EOF>", "").Split(","c)
         Dim product As String = If(f.Length > 1, f(1), "")
-        Dim ip As String = Array.Find(Net.Dns.GetHostEntry(HostName).AddressList, Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork).ToString()
         Select Case f(0)
             Case "10" : Return Encode(11)
             Case "0" : Return Encode(2)
             Case "20" : Return Encode(22)
-            Case "130" : Return HostName & "," & ip & "," & MAC
-            Case "60" : Return MAC & "," & ip & ",Nil"
+            Case "130" : Return HostName & "," & IP & "," & MAC
+            Case "60" : Return MAC & "," & IP & ",Nil"
             Case "9000" : Return String.Join(",", Linq.Enumerable.Repeat("Nil", 11))
             Case "9110", "9100"
                 Return "Product: " & product & If(f.Length > 2, " (code " & f(2) & ")", "") & "," &
