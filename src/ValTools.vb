@@ -156,6 +156,15 @@ Partial Public Class ValTools
         End If
     End Sub
 
+    Private Sub AnalyzeLicense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalyzeLicense.Click
+        ' Command 90 with the product; the reply is shown as it comes, without Decode.
+        If _ProductName = "" Then
+            MsgBox("Select Product and Proceed...", MsgBoxStyle.Critical, Description)
+            Exit Sub
+        End If
+        MsgBox(StartClient(ServerName.Text, ANALYZE_LICENSE & "," & PrNameReg))
+    End Sub
+
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim Command As String
         Dim ReturnText As String

@@ -25,4 +25,14 @@ Public Class ValToolsTests
         Assert.Equal({"11"}, Answer(Sub() v.Button4.PerformClick()))
         Assert.Equal({"22"}, Answer(Sub() v.Button6.PerformClick()))
     End Sub
+
+    <Fact>
+    Sub AnalyzeLicenseNeedsAProductThenShowsTheServersReply()
+        Dim v As New ValTools
+        Answer(Sub() v.Show())
+        _ProductName = ""
+        Assert.Equal({"Select Product and Proceed..."}, Answer(Sub() v.AnalyzeLicense.PerformClick()))
+        v.PrDesc.SelectedIndex = 2
+        Assert.Equal({"Error,The SSTLM stand-in holds no license: command 90 refused for SOFTWARE\VIEWER"}, Answer(Sub() v.AnalyzeLicense.PerformClick()))
+    End Sub
 End Class
