@@ -46,9 +46,13 @@ Public Class AnalyseToolTests
     End Sub
 
     <Fact>
-    Sub AnalyseKeyShowsTheServerRefusal()
+    Sub AnalyseKeyListsTheServersAnalysisAndTheFreeLicenses()
         Dim t = Tool(1)
-        Assert.Equal({"The SSTLM stand-in holds no license: command 5000 refused for SOFTWARE\PLANNER"}, Answer(Sub() t.Analyse.PerformClick()))
+        Assert.Empty(Answer(Sub() t.Analyse.PerformClick()))
+        Dim lines = t.result.Items.Cast(Of String).ToArray()
+        Assert.Equal({"Product :Plant Planner 2.0", "Product: SOFTWARE\PLANNER", "No license is installed for SOFTWARE\PLANNER"}, lines.Take(3))
+        Assert.Equal(10, lines.Length)
+        Assert.Equal("No. of free license(s) = 0", lines(8))
     End Sub
 
     <Fact>

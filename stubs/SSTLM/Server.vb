@@ -92,6 +92,13 @@ Module Server
                        "No license is installed for " & product & " on " & HostName & "," &
                        "Server: " & HostName & " port " & Port & If(UDP, " UDP", " TCP") & "," &
                        "Log file: " & LogFile & ","
+            Case "5000"
+                Return "Analysis,Product: " & product & "," &
+                       "No license is installed for " & product & "," &
+                       "Host: " & HostName & "," & "IP address: " & IP & "," &
+                       "Port: " & Port & "," & "Transport: " & If(UDP, "UDP", "TCP") & "," &
+                       "Total: 0,"
+            Case "100" : Return "0"
             Case "9001"
                 IO.File.Delete(LogFile)
                 Return "TRUE"
