@@ -393,9 +393,9 @@ Public Class AnalyseTool
     Private Sub result_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles result.DoubleClick
         Dim fld() As String
         If result.SelectedIndex < 0 Then Exit Sub
-        ' For a "label: value" line, the text after the first colon is prefilled so it can be
+        ' For a "label: value" line, all the text after the first colon is prefilled so it can be
         ' copied. A line with no colon shows the whole line.
-        fld = Split(result.Items(result.SelectedIndex), ":")
+        fld = Split(result.Items(result.SelectedIndex), ":", 2)
         If UBound(fld) > 0 Then
             Dim Ml As String = InputBox(fld(0), fld(0), Trim(fld(1)))
         Else
@@ -644,15 +644,21 @@ Public Class AnalyseTool
         Else
             System.Windows.Forms.Cursor.Current = Cursors.AppStarting
             System.Windows.Forms.Cursor.Show()
-            Shell("installutil sstlm.exe", AppWinStyle.Hide, True)
-            Shell(VB6.GetPath & "\ConfigService.exe config sstlm  type= interact type= own", AppWinStyle.Hide, True)
-            ' Writing under HKLM needs administrator rights. If this throws, the handler exits and
-            ' net start below is not run.
-            Microsoft.Win32.Registry.LocalMachine.OpenSubKey("system\CurrentControlSet\control\Session Manager\Environment", True).SetValue("SSTLM", System.Net.Dns.GetHostName)
-            ' This call is not waited on, so the message below can appear before the service has
-            ' finished starting.
-            Shell("cmd.exe /c net start sstlm", AppWinStyle.MinimizedFocus, False)
-            MsgBox("DALTATO License Manager Service Registered Successfully", MsgBoxStyle.Exclamation, Description)
+            Try
+                Shell("installutil sstlm.exe", AppWinStyle.Hide, True)
+                Shell(VB6.GetPath & "\ConfigService.exe config sstlm  type= interact type= own", AppWinStyle.Hide, True)
+                ' Writing under HKLM needs administrator rights. If this fails, the error is shown
+                ' and net start below is not run.
+                Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("system\CurrentControlSet\control\Session Manager\Environment", True)
+                    Key.SetValue("SSTLM", System.Net.Dns.GetHostName)
+                End Using
+                ' This call is not waited on, so the message below can appear before the service has
+                ' finished starting.
+                Shell("cmd.exe /c net start sstlm", AppWinStyle.MinimizedFocus, False)
+                MsgBox("DALTATO License Manager Service Registered Successfully", MsgBoxStyle.Exclamation, Description)
+            Catch ex As System.Exception
+                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            End Try
             System.Windows.Forms.Cursor.Current = Cursors.Default
             System.Windows.Forms.Cursor.Show()
         End If

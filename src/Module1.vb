@@ -83,42 +83,45 @@ Module Module1
         Dim p As String, pt As String
         Dim input As String, temp As Array
 
-        ' Reads config.ini from the application folder. Nothing here catches a missing file, so
-        ' the exception reaches the caller.
+        ' Reads config.ini from the application folder. Without the file the default port and
+        ' transport stay.
         Dim iFile As Integer = FreeFile()
-        FileOpen(iFile, App + "\config.ini", OpenMode.Input, OpenAccess.Read)
-        While Not EOF(iFile)
-            input = LineInput(iFile)
-            ' Case-insensitive substring match, so any line containing "useport" counts. When
-            ' several lines match, the last one wins.
-            If input.ToLower.IndexOf("useport") <> -1 Then
-                temp = input.Split("=")
-                ' Only the text after the first "=" is parsed. "useport=12500" gives 12500; a
-                ' non-numeric value resets Port to 12000.
-                If UBound(temp) > 0 Then
-                    If Integer.TryParse(temp(1), Port) Then
-                        Integer.TryParse(temp(1), Port)
-                    Else
-                        Port = 12000
+        If System.IO.File.Exists(App + "\config.ini") Then
+            FileOpen(iFile, App + "\config.ini", OpenMode.Input, OpenAccess.Read)
+            While Not EOF(iFile)
+                input = LineInput(iFile)
+                ' Case-insensitive substring match, so any line containing "useport" counts. When
+                ' several lines match, the last one wins.
+                If input.ToLower.IndexOf("useport") <> -1 Then
+                    temp = input.Split("=")
+                    ' Only the text after the first "=" is parsed. "useport=12500" gives 12500; a
+                    ' non-numeric value resets Port to 12000.
+                    If UBound(temp) > 0 Then
+                        If Integer.TryParse(temp(1), Port) Then
+                            Integer.TryParse(temp(1), Port)
+                        Else
+                            Port = 12000
+                        End If
                     End If
                 End If
-            End If
 
-            ' Any port_type line that mentions "udp" anywhere switches UDP on. Nothing in this
-            ' routine switches it back off.
-            If input.ToLower.IndexOf("port_type") <> -1 Then
-                If input.ToLower.IndexOf("udp") <> -1 Then
-                    UDP = True
+                ' Any port_type line that mentions "udp" anywhere switches UDP on. Nothing in this
+                ' routine switches it back off.
+                If input.ToLower.IndexOf("port_type") <> -1 Then
+                    If input.ToLower.IndexOf("udp") <> -1 Then
+                        UDP = True
+                    End If
                 End If
-            End If
-        End While
-        FileClose(iFile)
+            End While
+            FileClose(iFile)
+        End If
 
         ' check for system environmental variables (will take precedence over config.ini)
         p = Environ("USEPORT")
-        ' Environment values are applied after the file, so they override it.
+        ' Environment values are applied after the file, so they override it. A value that is not
+        ' a whole number leaves Port as it was.
         If p <> "" Then
-            If Integer.TryParse(p, Port) Then
+            If Integer.TryParse(p, Nothing) Then
                 Integer.TryParse(p, Port)
             End If
         End If
@@ -171,7 +174,7 @@ Module Module1
                 AnalyseTool.PrDesc.Items.Add(MRs.Fields(1).Value)
                 ' A row that fails this test is left out of PrName only. After that, PrName
                 ' indexes no longer line up with PrDesc and PrCode.
-                If MRs.Fields(0).Value <> "DBNull" Then
+                If Not IsDBNull(MRs.Fields(0).Value) Then
                     AnalyseTool.PrName.Items.Add(UCase(MRs.Fields(0).Value))
                 End If
                 AnalyseTool.PrCode.Items.Add(MRs.Fields(2).Value)
@@ -183,13 +186,14 @@ Module Module1
         Exit Function
 Errdesc:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, Description)
+        If MAdoCon.State = ADODB.ObjectStateEnum.adStateOpen Then MAdoCon.Close()
     End Function
 
     ' Start client function: input file path, operation code and server information along with branch community/QID
     ' Output:  operation message
     Public Function UDPStartClient(ByVal Server As String, ByVal Request As String, ByVal port As Integer) As String
         ' Sends one ASCII datagram and takes one datagram back as the whole reply. Receive blocks
-        ' the calling thread until something arrives.
+        ' the calling thread until something arrives, for at most 15 seconds.
         Dim ClientSocket As New System.Net.Sockets.UdpClient
 
         Dim errmsg As String = "Error,Not able to contact remote machine " & Server & "@ UDP Port:" & port & ". Possible causes are " & vbCrLf & _
@@ -201,6 +205,7 @@ Errdesc:
             ClientSocket.Client.SetSocketOption(Net.Sockets.SocketOptionLevel.Socket, Net.Sockets.SocketOptionName.ReuseAddress, True)
             ' Connect fixes the remote endpoint, so Send needs no address.
             ClientSocket.Connect(Server, port)
+            ClientSocket.Client.ReceiveTimeout = 15000
 
 
             Dim outputBytes As [Byte]() = System.Text.Encoding.ASCII.GetBytes(Request)
@@ -221,7 +226,7 @@ Errdesc:
     End Function
     ''' <summary>
     ''' Sends Request with ",&lt;EOF&gt;" appended over TCP, or over UDP when UDP is set. Returns
-    ''' the reply, or an "Error," message when the server cannot be reached.
+    ''' the reply, or an "Error," message when the server cannot be reached or does not answer.
     ''' </summary>
     Public Function StartClient(ByVal Server As String, ByVal Request As String) As String
 
@@ -259,33 +264,41 @@ Errdesc:
         Request = Request & ",<EOF>"
         SaslClient = System.Text.Encoding.Default.GetBytes(Request.ToCharArray())
 
-        server_conn.GetStream.Write(SaslClient, 0, SaslClient.Length)
+        Try
+            server_conn.GetStream.Write(SaslClient, 0, SaslClient.Length)
 
-        ' Loops on DoEvents until the first bytes arrive, so the window keeps responding. There is
-        ' no timeout, and other UI events can run during the wait.
-        While (server_conn.GetStream.DataAvailable = False)
-            System.Windows.Forms.Application.DoEvents()
-        End While
-        If server_conn.GetStream.DataAvailable Then
-            ' A single Read of up to 1025 bytes (array bound 1024). The reply must fit in this one
-            ' read.
-            server_conn.GetStream.Read(SaslServer, 0, SaslServer.Length)
-
-
-            abyt = System.Text.Encoding.Default.GetString(SaslServer)
-            Dim temp As String = ""
-            ' Copies characters up to the first NUL. The buffer starts zeroed, so the unread tail
-            ' ends the loop.
-            While Asc(Mid(abyt, Startpos, 1)) <> 0
-                temp += Mid(abyt, Startpos, 1)
-                Startpos = Startpos + 1
+            ' Loops on DoEvents until the first bytes arrive, so the window keeps responding. Other
+            ' UI events can run during the wait, which gives up after 15 seconds.
+            server_conn.ReceiveTimeout = 15000
+            Dim Deadline As Date = Now.AddMilliseconds(server_conn.ReceiveTimeout)
+            While (server_conn.GetStream.DataAvailable = False)
+                If Now > Deadline Then Throw New TimeoutException()
+                System.Windows.Forms.Application.DoEvents()
             End While
+            If server_conn.GetStream.DataAvailable Then
+                ' Reads up to 1025 bytes at a time (array bound 1024) until the server closes the
+                ' connection, so a reply that comes in several segments is read whole.
+                Dim n As Integer = 1
+                abyt = ""
+                While n > 0
+                    n = server_conn.GetStream.Read(SaslServer, 0, SaslServer.Length)
+                    abyt += System.Text.Encoding.Default.GetString(SaslServer, 0, n)
+                End While
+                Dim temp As String = ""
+                ' Copies characters up to the first NUL or the end of the reply.
+                While Startpos <= Len(abyt) AndAlso Asc(Mid(abyt, Startpos, 1)) <> 0
+                    temp += Mid(abyt, Startpos, 1)
+                    Startpos = Startpos + 1
+                End While
 
-            SyncLock (t)
+                SyncLock (t)
 
-            End SyncLock
-            StartClient = temp
-        End If
+                End SyncLock
+                StartClient = temp
+            End If
+        Catch ex As Exception
+            StartClient = "Error,No reply from remote machine " & Server & "@ TCP Port:" & Port & ". " & ex.Message
+        End Try
         server_conn.Close()
         Exit Function
     End Function

@@ -15,8 +15,8 @@ Partial Public Class ValTools
 
 #Region " Procedure Function Area "
     Function Validation_Database()
+        Dim Conn As New ADODB.Connection
         Try
-            Dim Conn As New ADODB.Connection
             Dim Rs As New ADODB.Recordset
 
             Dim SQL As String = ""
@@ -60,6 +60,8 @@ Partial Public Class ValTools
             Conn.Close()
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Description)
+            ' Closing the connection also closes its recordset.
+            If Conn.State = ADODB.ObjectStateEnum.adStateOpen Then Conn.Close()
         End Try
     End Function
 #End Region
@@ -104,6 +106,7 @@ Partial Public Class ValTools
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         Validation_Database()
         IPAd.Text = ipAdd.ToString
         ' Only the first entry returned by MACAdd is shown.

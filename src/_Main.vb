@@ -10,14 +10,21 @@ Public Class _Main
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.AppStarting
         System.Windows.Forms.Cursor.Show()
-        ' installutil and sstlm.exe are found through the current directory and PATH.
-        Shell("installutil sstlm.exe", AppWinStyle.Hide, True)
-        Shell(GetPath() + "\ConfigService.exe config sstlm  type= interact type= own", AppWinStyle.Hide, True)
-        ' Writing under HKEY_LOCAL_MACHINE needs administrator rights.
-        Microsoft.Win32.Registry.LocalMachine.OpenSubKey("system\CurrentControlSet\control\Session Manager\Environment", True).SetValue("SSTLM", System.Net.Dns.GetHostName())
-        ' Not waited on, so the success message appears whether or not the service started.
-        Shell("cmd.exe /c net start sstlm")
-        MsgBox("DALTATO License Manager Service Registered Successfully", MsgBoxStyle.Exclamation, Module1.Description)
+        Try
+            ' installutil and sstlm.exe are found through the current directory and PATH.
+            Shell("installutil sstlm.exe", AppWinStyle.Hide, True)
+            Shell(GetPath() + "\ConfigService.exe config sstlm  type= interact type= own", AppWinStyle.Hide, True)
+            ' Writing under HKEY_LOCAL_MACHINE needs administrator rights. If this fails, the error
+            ' is shown instead of the success message.
+            Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("system\CurrentControlSet\control\Session Manager\Environment", True)
+                Key.SetValue("SSTLM", System.Net.Dns.GetHostName())
+            End Using
+            ' Not waited on, so the success message appears whether or not the service started.
+            Shell("cmd.exe /c net start sstlm")
+            MsgBox("DALTATO License Manager Service Registered Successfully", MsgBoxStyle.Exclamation, Module1.Description)
+        Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Module1.Description)
+        End Try
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         System.Windows.Forms.Cursor.Show()
     End Sub
