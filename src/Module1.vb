@@ -47,7 +47,7 @@ Module Module1
     Public Const REGISTER_BORROW_DETAILS = 3600                                                     ' Borrow license, Quick result
     Public Const RETURN_BORROWED_LICENSE = 4600                                                     ' Check in Borrowed License
     Public Const INSTALL_BORROWED_LICENSE = 4700                                                    ' Install a borrowed license on a client machine
-    Public Const DELETE_BORRWED_LICENSE = 4800
+    Public Const DELETE_BORROWED_LICENSE = 4800
     Public Const GET_BORROWED_INFO = 4900                                                           ' Getting borrowed license details for disconnected license
     Public Const GET_BORROWED_LIST = 4950                                                           ' Getting borrowed details for all licensed files
     Public Const GET_ANALYSIS_RESULTS = 5000                                                        ' getting analysis results from Analysis tool
@@ -97,9 +97,7 @@ Module Module1
                     ' Only the text after the first "=" is parsed. "useport=12500" gives 12500; a
                     ' non-numeric value resets Port to 12000.
                     If UBound(temp) > 0 Then
-                        If Integer.TryParse(temp(1), Port) Then
-                            Integer.TryParse(temp(1), Port)
-                        Else
+                        If Not Integer.TryParse(temp(1), Port) Then
                             Port = 12000
                         End If
                     End If
@@ -231,16 +229,12 @@ Errdesc:
     Public Function StartClient(ByVal Server As String, ByVal Request As String) As String
 
         Dim server_conn As New System.Net.Sockets.TcpClient
-        Dim SaslClient() As Byte
-        Dim SaslServer(1024) As Byte
-        Dim abyt As String
+        Dim RequestBytes() As Byte
+        Dim ReplyBuffer(1024) As Byte
+        Dim Reply As String
         Dim Startpos As Integer = 1
         StartClient = ""
 
-        Dim t As System.Threading.Thread
-        Dim s As String
-        t = System.Threading.Thread.CurrentThread
-        s = t.Name
         Try
             ' In UDP mode the TCP client is never connected, and UDPStartClient adds the same
             ' terminator.
@@ -252,20 +246,16 @@ Errdesc:
                 Exit Function
             End If
         Catch ea As Exception
-            Dim msg As String
-            SyncLock (t)
-                msg = "Error,Not able to contact remote machine " & Server & "@ TCP Port:" & Port & ". Possible causes are " & vbCrLf & _
+            StartClient = "Error,Not able to contact remote machine " & Server & "@ TCP Port:" & Port & ". Possible causes are " & vbCrLf & _
                           "1. SSTLM service is not running in server " & Server & "@ TCP Port:" & Port & " or" & vbCrLf & _
                           "2. You might be running an old version of SSTLM in the Server " & Server
-            End SyncLock
-            StartClient = msg
             Exit Function
         End Try
         Request = Request & ",<EOF>"
-        SaslClient = System.Text.Encoding.Default.GetBytes(Request.ToCharArray())
+        RequestBytes = System.Text.Encoding.Default.GetBytes(Request)
 
         Try
-            server_conn.GetStream.Write(SaslClient, 0, SaslClient.Length)
+            server_conn.GetStream.Write(RequestBytes, 0, RequestBytes.Length)
 
             ' Loops on DoEvents until the first bytes arrive, so the window keeps responding. Other
             ' UI events can run during the wait, which gives up after 15 seconds.
@@ -279,21 +269,18 @@ Errdesc:
                 ' Reads up to 1025 bytes at a time (array bound 1024) until the server closes the
                 ' connection, so a reply that comes in several segments is read whole.
                 Dim n As Integer = 1
-                abyt = ""
+                Reply = ""
                 While n > 0
-                    n = server_conn.GetStream.Read(SaslServer, 0, SaslServer.Length)
-                    abyt += System.Text.Encoding.Default.GetString(SaslServer, 0, n)
+                    n = server_conn.GetStream.Read(ReplyBuffer, 0, ReplyBuffer.Length)
+                    Reply += System.Text.Encoding.Default.GetString(ReplyBuffer, 0, n)
                 End While
                 Dim temp As String = ""
                 ' Copies characters up to the first NUL or the end of the reply.
-                While Startpos <= Len(abyt) AndAlso Asc(Mid(abyt, Startpos, 1)) <> 0
-                    temp += Mid(abyt, Startpos, 1)
+                While Startpos <= Len(Reply) AndAlso Asc(Mid(Reply, Startpos, 1)) <> 0
+                    temp += Mid(Reply, Startpos, 1)
                     Startpos = Startpos + 1
                 End While
 
-                SyncLock (t)
-
-                End SyncLock
                 StartClient = temp
             End If
         Catch ex As Exception
