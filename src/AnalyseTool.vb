@@ -13,7 +13,7 @@ Public Class AnalyseTool
                 MsgBox("SSTLM Server Name / IP Address is required.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
                 Exit Sub
             End If
-            cmd = 130
+            cmd = MACHINE_INFO
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -25,7 +25,7 @@ Public Class AnalyseTool
             Me.result.Items.Add("IP Address: " & ln(1))
             Me.result.Items.Add("")
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
     Private Sub delkey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -41,7 +41,7 @@ Public Class AnalyseTool
             Pstr = "Delete the License information completely. Really want to proceed?."
             resp = MsgBox(Pstr, MsgBoxStyle.Critical + MsgBoxStyle.YesNo, Description)
             If resp <> MsgBoxResult.Yes Then Exit Sub
-            cmd = 140 & "," & PrNameReg & "," & Environ("UserName")
+            cmd = DELETE_REMOTE_LICENSE & "," & PrNameReg & "," & Environ("UserName")
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -54,7 +54,7 @@ Public Class AnalyseTool
                 RefreshInput()
             End If
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 	 Private Sub clos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -77,7 +77,7 @@ Public Class AnalyseTool
             End If
             Return 1
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
             Return 0
         End Try
     End Function
@@ -114,7 +114,7 @@ Public Class AnalyseTool
 
         BorrowLic.Enabled = False
         SaveLic.Enabled = True
-        cmd = 9000 & "," & PrNameReg
+        cmd = GET_FULL_DETAILS & "," & PrNameReg
         result = StartClient(LicServer, cmd)
         If result.IndexOf("Error") <> -1 Then
             MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -123,7 +123,7 @@ Public Class AnalyseTool
         ln = result.Split(",")
         ' The reply must carry at least 11 comma fields (indexes 0 to 10), because each one is
         ' copied into a global below.
-        If UBound(ln) < Int(10) Then
+        If UBound(ln) < 10 Then
             MsgBox("Error, something wrong! Not all required values are received - " & result, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
             Return ""
         End If
@@ -172,7 +172,7 @@ Public Class AnalyseTool
             End If
             Return ""
     End Function
-    Private Sub _AnalysisTool_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AnalyseTool_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Analyse_Database()
         Me.akey.BackColor = Color.Silver
         Me.akey.Enabled = False
@@ -236,11 +236,11 @@ Public Class AnalyseTool
     Private Sub Analyse_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Analyse.Click
         Dim cmd As String, result As String, ln() As String
         Dim ll() As String, lr() As String
-        Dim ttl As Short, libc As Short
+        Dim TotalField As Short, FreeLicenses As Short
         Dim var As String
         Try
             If input_ok() = 0 Then Exit Sub
-            cmd = 5000 & "," & PrNameReg
+            cmd = GET_ANALYSIS_RESULTS & "," & PrNameReg
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -255,7 +255,7 @@ Public Class AnalyseTool
             Me.result.Items.Add(ln(5))
             Me.result.Items.Add(ln(6))
             Me.result.Items.Add("-------------------------------------------------------------------------------------------------------")
-            cmd = 100 & "," & PrNameReg
+            cmd = LICENSE_USAGE_DETAILS & "," & PrNameReg
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -282,16 +282,16 @@ Public Class AnalyseTool
             End If
             ' The next-to-last field of the first reply holds the total as "label: n". Parsing
             ' starts two characters past the colon, so "Total: 5" gives "5".
-            ttl = UBound(ln) - 1
-            Dim str As String = ln(ttl). _
-                Substring(ln(ttl).IndexOf(":") + 2).Trim
+            TotalField = UBound(ln) - 1
+            Dim str As String = ln(TotalField). _
+                Substring(ln(TotalField).IndexOf(":") + 2).Trim
             ' Free licences are the total minus those in use. A total of 5 and a reply ending ";2"
             ' prints 3.
-            libc = Convert.ToInt16(str) - Convert.ToInt16(ll(UBound(ll)))
-            Me.result.Items.Add("No. of free license(s) = " & libc)
+            FreeLicenses = Convert.ToInt16(str) - Convert.ToInt16(ll(UBound(ll)))
+            Me.result.Items.Add("No. of free license(s) = " & FreeLicenses)
             Me.result.Items.Add("-------------------------------------------------------------------------------------------------------")
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -308,7 +308,7 @@ Public Class AnalyseTool
         Dim cmd As String
         Try
             If input_ok() = 0 Then Exit Sub
-            cmd = 9100 & "," & PrNameReg
+            cmd = TROUBLE_SHOOT_INFO & "," & PrNameReg
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -327,7 +327,7 @@ Public Class AnalyseTool
             FileClose(FreeN)
         Catch ex As System.Exception
             FileClose(FreeN)
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -344,7 +344,7 @@ Public Class AnalyseTool
             Pstr = "Delete the License information completely. Really want to proceed?."
             resp = MsgBox(Pstr, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Description)
             If resp <> MsgBoxResult.Yes Then Exit Sub
-            cmd = 140 & "," & PrNameReg & "," & Environ("UserName")
+            cmd = DELETE_REMOTE_LICENSE & "," & PrNameReg & "," & Environ("UserName")
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -360,7 +360,7 @@ Public Class AnalyseTool
                 RefreshInput()
             End If
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -373,7 +373,7 @@ Public Class AnalyseTool
                 MsgBox("SSTLM Server Name / IP Address is required.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
                 Exit Sub
             End If
-            cmd = 130
+            cmd = MACHINE_INFO
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -387,7 +387,7 @@ Public Class AnalyseTool
             Me.result.Items.Add("IP Address: " & ln(1))
             Me.result.Items.Add("")
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
     Private Sub result_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles result.DoubleClick
@@ -397,9 +397,9 @@ Public Class AnalyseTool
         ' copied. A line with no colon shows the whole line.
         fld = Split(result.Items(result.SelectedIndex), ":", 2)
         If UBound(fld) > 0 Then
-            Dim Ml As String = InputBox(fld(0), fld(0), Trim(fld(1)))
+            InputBox(fld(0), fld(0), Trim(fld(1)))
         Else
-            Dim Ml As String = InputBox(fld(0), fld(0), fld(0))
+            InputBox(fld(0), fld(0), fld(0))
         End If
     End Sub
 
@@ -407,7 +407,7 @@ Public Class AnalyseTool
         Dim cmd As String, result As String, ln() As String
         Try
             If input_ok() = 0 Then Exit Sub
-            cmd = 9110 & "," & PrNameReg & "," & _ProductCode
+            cmd = DIAGNOSE_PRODUCT & "," & PrNameReg & "," & _ProductCode
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -420,7 +420,7 @@ Public Class AnalyseTool
             Next
             Me.result.Items.Add("")
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -440,7 +440,7 @@ Public Class AnalyseTool
             FileClose(FreeN)
         Catch ex As System.Exception
             FileClose(FreeN)
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -468,7 +468,7 @@ Public Class AnalyseTool
                 Frm.ShowDialog()
             End If
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -481,7 +481,7 @@ Public Class AnalyseTool
                 ' MPusr is read as hexadecimal and then offset, so "1A00" gives 6656 - 6078 + 1234
                 ' = 1812. If MPusr is empty, the user count stays 0.
                 If MPusr <> "" Then usr = Int(CLng("&H" & MPusr) - 6078 + 1234)
-                cmd = 4900 & "," & PrNameReg
+                cmd = GET_BORROWED_INFO & "," & PrNameReg
                 result = StartClient(LicServer, cmd)
                 If result.IndexOf("Error") <> -1 Then
                     MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -506,7 +506,7 @@ Public Class AnalyseTool
                 MsgBox("Product license is not borrowed to any machine.", MsgBoxStyle.Critical, Description)
                 Exit Sub
             End If
-            cmd = 4950 & "," & QidBin & "," & Pkey
+            cmd = GET_BORROWED_LIST & "," & QidBin & "," & Pkey
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -525,7 +525,7 @@ Public Class AnalyseTool
     Private Sub ReStart_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReStart.Click
         Dim cmd As String, result As String
         If input_ok() = 0 Then Exit Sub 'check for valid param
-        cmd = 0 & "," & PrNameReg & "," & Environ("UserName")
+        cmd = RELEASE_LICENSE & "," & PrNameReg & "," & Environ("UserName")
         result = StartClient(LicServer, cmd)
         If result.IndexOf("Error") <> -1 Then
             MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -579,7 +579,6 @@ Public Class AnalyseTool
         ' input_ok is not called here, so this runs with whatever PrNameReg currently holds.
         If LicServer.ToLower = MachineName.ToLower Then
             Try
-                Dim FreeN As Integer = FreeFile()
                 Me.result.Items.Clear()
                 If (System.IO.File.Exists(App & "\SSTLM.log")) Then
                     System.IO.File.Delete(App & "\SSTLM.log")
@@ -588,7 +587,7 @@ Public Class AnalyseTool
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
             End Try
         Else
-            cmd = 9001 & "," & PrNameReg & "," & Environ("UserName")
+            cmd = DELETE_LOG & "," & PrNameReg & "," & Environ("UserName")
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -607,7 +606,7 @@ Public Class AnalyseTool
                 Exit Sub
             End If
             ' Fields are joined with commas, so the key text must not contain a comma itself.
-            cmd = 40 & "," & PrNameReg & "," & akey.Text & "," & Environ("UserName")
+            cmd = INSTALL_LICENSE & "," & PrNameReg & "," & akey.Text & "," & Environ("UserName")
             result = StartClient(LicServer, cmd)
             If result.IndexOf("Error") <> -1 Then
                 MsgBox(result.Replace("Error,", ""), MsgBoxStyle.Critical, Description)
@@ -616,7 +615,7 @@ Public Class AnalyseTool
                 MsgBox("Installed successfully", MsgBoxStyle.Information, Description)
             End If
         Catch ex As System.Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
         End Try
     End Sub
 
@@ -657,7 +656,7 @@ Public Class AnalyseTool
                 Shell("cmd.exe /c net start sstlm", AppWinStyle.MinimizedFocus, False)
                 MsgBox("DALTATO License Manager Service Registered Successfully", MsgBoxStyle.Exclamation, Description)
             Catch ex As System.Exception
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Description)
             End Try
             System.Windows.Forms.Cursor.Current = Cursors.Default
             System.Windows.Forms.Cursor.Show()

@@ -1,6 +1,3 @@
-Imports Microsoft.VisualBasic.Compatibility
-Imports Microsoft.VisualBasic.Compatibility.Vb6
-Imports System.Windows.Forms
 ''' <summary>
 ''' Dialog with two views: borrowing a license from a remote machine, or showing and returning one
 ''' already borrowed. Every step is a request to a license server, and only the text of the reply is
@@ -35,7 +32,7 @@ Public Class Borrow
                     ' is not hex, or a result too large for Integer, throws into the Catch below.
                     UsrNo = CLng("&H" & MPusr) - 6078 + 1234
                 End If
-                Dim Info As String = "4900" & "," & PrNameReg
+                Dim Info As String = GET_BORROWED_INFO & "," & PrNameReg
                 RtnMsg = StartClient(LicServer, Info)
                 ' A reply containing "Error" anywhere counts as failure, and the controls are left
                 ' as they were.
@@ -75,7 +72,7 @@ Public Class Borrow
                 Details.Items.Clear()
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
         End Try
     End Sub
 
@@ -101,7 +98,7 @@ Public Class Borrow
             If AnalyseTool.input_ok() = False Then Exit Sub
             'Check if the user has the lic for the selected product.
 
-            Dim Info As String = "20" & "," & PrNameReg
+            Dim Info As String = CHECK_PRODUCT & "," & PrNameReg
             RtnMsg = StartClient(RemMacName.Text, Info)
             If RtnMsg.IndexOf("Error") <> -1 Then
                 MsgBox(RtnMsg.Replace("Error, ", ""), MsgBoxStyle.Critical, Description)
@@ -117,7 +114,7 @@ Public Class Borrow
             'Check if the no of users specified for borrowing is valid
 
             NoUsers = CInt(BrUsr.Text)
-            Info = "2600" & "," & PrNameReg
+            Info = BORROW_LICENSE_DETAILS & "," & PrNameReg
             RtnMsg = StartClient(RemMacName.Text, Info)
             If (RtnMsg.IndexOf("Error") <> -1) Or (RtnMsg.IndexOf("Unknown") <> -1) Then
                 MsgBox(RtnMsg.Replace("Error, ", ""), MsgBoxStyle.Critical, Description)
@@ -138,7 +135,7 @@ Public Class Borrow
                 End If
                 ' Fields are positional and joined with commas, so a value holding a comma shifts
                 ' every later field.
-                Info = "4700" & "," & Pkey & "," & PrNameReg & "," & RemMacName.Text & "," & ExpiryDt & "," & ExpiryTime & "," & ProductDesc & "," & ActivationKey & "," & CStr(NoUsers) & "," & LicType & "," & i
+                Info = INSTALL_BORROWED_LICENSE & "," & Pkey & "," & PrNameReg & "," & RemMacName.Text & "," & ExpiryDt & "," & ExpiryTime & "," & ProductDesc & "," & ActivationKey & "," & CStr(NoUsers) & "," & LicType & "," & i
                 RtnMsg = StartClient(LicServer, Info)
             End If
             If (RtnMsg.IndexOf("Error") <> -1) Or (RtnMsg.IndexOf("Unknown") <> -1) Then
@@ -151,21 +148,21 @@ Public Class Borrow
                 ' The first reply field must start with yyyyMMdd. It is re-sent as dd-MMM-yyyy,
                 ' with the month name from the current culture.
                 d = DateSerial(Integer.Parse(MachLicInfo(0).Substring(0, 4)), Integer.Parse(MachLicInfo(0).Substring(4, 2)), Integer.Parse(MachLicInfo(0).Substring(6, 2)))
-                ExpiryDt = Convert.ToDateTime(d).ToString("dd-MMM-yyyy")
-                Info = "3600" & "," & PrNameReg & "," & ExpiryDt & "," & MachLicInfo(2) & "," & LicServer & "," & MachLicInfo(3) & "," & MachLicInfo(4) & "," & CStr(NoUsers) & "," & Environ("UserName")
+                ExpiryDt = d.ToString("dd-MMM-yyyy")
+                Info = REGISTER_BORROW_DETAILS & "," & PrNameReg & "," & ExpiryDt & "," & MachLicInfo(2) & "," & LicServer & "," & MachLicInfo(3) & "," & MachLicInfo(4) & "," & CStr(NoUsers) & "," & Environ("UserName")
                 RtnMsg = StartClient(RemMacName.Text, Info)
 
                 If RtnMsg.IndexOf("Error") <> -1 Then
                     MsgBox(RtnMsg.Replace("Error, ", ""), MsgBoxStyle.Critical, Description)
                     ' The same 4800 request follows a successful return. Here it goes out after
                     ' the remote machine reports an error, and its reply is ignored.
-                    Info = "4800" & "," & PrNameReg
+                    Info = DELETE_BORROWED_LICENSE & "," & PrNameReg
                     RtnMsg = StartClient(LicServer, Info)
                     Exit Sub
                 Else
                     If Decode(RtnMsg) <> 3001 Then
                         MsgBox("Borrow not successfull. Not able to understand the response from server", MsgBoxStyle.Exclamation, Description)
-                        Info = "4800" & "," & PrNameReg
+                        Info = DELETE_BORROWED_LICENSE & "," & PrNameReg
                         RtnMsg = StartClient(AnalyseTool.SrvName.Text, Info)
                         Exit Sub
                     Else
@@ -181,7 +178,7 @@ Public Class Borrow
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToCharArray, MsgBoxStyle.Critical, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
         End Try
     End Sub
 
@@ -216,7 +213,7 @@ Public Class Borrow
             End If
             valstat = True
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
             valstat = False
         End Try
 
@@ -257,7 +254,7 @@ Public Class Borrow
             If AnalyseTool.input_ok() = False Then Exit Sub
             If ValidateReturn() = False Then Exit Sub
             ' The return goes to the machine the license was borrowed from, not to LicServer.
-            Dim Info As String = "4600" & "," & PrNameReg & "," & MPusr & "," & BrQid & "," & Environ("UserName")
+            Dim Info As String = RETURN_BORROWED_LICENSE & "," & PrNameReg & "," & MPusr & "," & BrQid & "," & Environ("UserName")
             RtnMsg = StartClient(BorrowedFrom, Info)
             If (RtnMsg.IndexOf("Error") <> -1) Then
                 MsgBox(RtnMsg.Replace("Error, ", ""), MsgBoxStyle.Critical, Description)
@@ -266,7 +263,7 @@ Public Class Borrow
                 ' Only a reply that decodes to 4001 counts as returned. Any other reply leaves the
                 ' borrowed state unchanged.
                 If Decode(RtnMsg) = 4001 Then
-                    Info = "4800" & "," & PrNameReg
+                    Info = DELETE_BORROWED_LICENSE & "," & PrNameReg
                     RtnMsg = StartClient(AnalyseTool.SrvName.Text, Info)
                     MsgBox("License Returned Successfully", MsgBoxStyle.OkOnly)
                     BorrowedLicense = False
@@ -281,7 +278,7 @@ Public Class Borrow
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
             Exit Sub
         End Try
     End Sub

@@ -1,5 +1,4 @@
 Imports System.Net
-Imports System.Convert
 Imports Microsoft.VisualBasic.Compatibility.VB6
 
 Partial Public Class ValTools
@@ -59,7 +58,7 @@ Partial Public Class ValTools
             Rs.Close()
             Conn.Close()
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Description)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Description)
             ' Closing the connection also closes its recordset.
             If Conn.State = ADODB.ObjectStateEnum.adStateOpen Then Conn.Close()
         End Try
@@ -120,7 +119,7 @@ Partial Public Class ValTools
         Dim Command As Integer
         Dim ReturnText As String
 
-        Command = 10 'Check connection ... Command.
+        Command = CHECK_CONNECTION 'Check connection ... Command.
         ReturnText = StartClient(ServerName.Text, Command.ToString) ' Command,Product Name, Product Version, CplusepleEnd , Full or evaluation
         ' Any reply containing "Error" is shown as it is; other replies go through Decode
         ' first.
@@ -143,7 +142,7 @@ Partial Public Class ValTools
         'M30
         ' 20  ,   SAM   , 5.00.0000  , 9002 ,   0  
         '(Cmd)Product Name,Description, Command, CplusepleEnd , Full/Evaluation
-        Command = 20 'Check product where,command Cmd
+        Command = CHECK_PRODUCT 'Check product where,command Cmd
         ' For product SAM the message is "20,SOFTWARE\SAM".
         ProductInfo = Command & "," & PrNameReg 'Product Name,Description, Command, CplusepleEnd , Full/Evaluation
         If _ProductName = "" Then
@@ -176,7 +175,7 @@ Partial Public Class ValTools
         'M30
         ' 0 ,   SAM   ,   5.00.0000  ,    9002 ,    0  
         '(Cmd)Product Name,Description, Command, CplusepleEnd , Full/Evaluation
-        Command = 0 'Release License Command
+        Command = RELEASE_LICENSE 'Release License Command
         ProductInfo = Command & "," & PrNameReg 'Product Name,Description, Command, CplusepleEnd , Full/Evaluation
         ReturnText = StartClient(ServerName.Text, ProductInfo) ' Command,Product Name, Product Version, CplusepleEnd , Full or evaluation
         If ReturnText.IndexOf("Error") = -1 Then
@@ -193,7 +192,7 @@ Partial Public Class ValTools
         Dim ProductInfo As String
 
         '(Cmd)Product Name,Description, Command, CplusepleEnd , Full/Evaluation
-        Command = -1 'Terminate License Command 
+        Command = TERM 'Terminate License Command 
         ' Only "-1" is sent, with no product. The reply is shown without Decode.
         ProductInfo = Command
 

@@ -1,4 +1,3 @@
-Imports Microsoft.Win32
 Imports System.IO
 
 Public Class _Install
@@ -46,10 +45,10 @@ Public Class _Install
             If s(0) = "Error" Then
                 Exit Function
             End If
-            ' A reply with eleven fields (upper bound 10, the value of CHECK_CONNECTION) is read
+            ' A reply with eleven fields (upper bound 10) is read
             ' as a borrowed license: s(8) holds the days left and s(9) and s(10) the expiry. Any
             ' other field count reads the expiry date from s(2).
-            If UBound(s) = CHECK_CONNECTION Then
+            If UBound(s) = 10 Then
                 ' Borrowed License
                 DaysLeft = Long.Parse(s(8))
             Else
@@ -66,15 +65,15 @@ Public Class _Install
                     MsgBoxStyle.Critical, DialogDesc)
                 End If
             End If
-            If UBound(s) = CHECK_CONNECTION Then
-                ExpDate.Text = s(9) + "," + s(CHECK_CONNECTION)
+            If UBound(s) = 10 Then
+                ExpDate.Text = s(9) + "," + s(10)
             Else
                 ExpDate.Text = Convert.ToDateTime(s(2)).ToShortDateString
             End If
             Nusers.Text = s(6)
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, DialogDesc)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, DialogDesc)
         End Try
     End Function
     Public DialogDesc As String = "Product Key"
@@ -127,7 +126,7 @@ Public Class _Install
             Call ShowDetails()
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, DialogDesc)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, DialogDesc)
         End Try
 
     End Sub
@@ -214,7 +213,7 @@ Public Class _Install
             Call SaveUserInfo()
 
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, DialogDesc)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, DialogDesc)
         End Try
     End Sub
     Public Overloads Function Decode(ByVal x As String) As Integer
